@@ -1,0 +1,338 @@
+Module GLOBALES
+
+    ''' <summary>
+    ''' pkp is the number of arcseconds in a degree, and ck is the degrees in pi radians.
+    ''' </summary>
+    Dim pkp As Integer = 3600
+    Dim ck As Integer = 180
+    Dim pi As Double = 4 * Math.Atan(1.0#)
+
+    ''' <summary>
+    ''' Allows digits, control keys such as Backspace, and punctuation such as the DMS separator.
+    ''' Every other key is rejected.
+    ''' </summary>
+    Public Sub solo_numeros(ByVal e As System.Windows.Forms.KeyPressEventArgs)
+        If Char.IsDigit(e.KeyChar) Then
+            e.Handled = False
+        Else
+            If Char.IsControl(e.KeyChar) Then
+                e.Handled = False
+            Else
+                If Char.IsPunctuation(e.KeyChar) Then
+                    e.Handled = False
+                Else
+                    e.Handled = True
+                End If
+            End If
+        End If
+    End Sub
+
+    Public Function A0(ByVal RADIO, ByVal DELTA, ByVal TANG)
+        DELTA = PASAR(DELTA, DELTA)
+        TANG = RADIO * Math.Tan(0.5 * DELTA)
+        Return TANG
+    End Function
+
+    Public Function A1(ByVal RADIO, ByVal DELTA, ByVal LCUR)
+        DELTA = PASAR(DELTA, DELTA)
+        LCUR = DELTA * RADIO
+        Return LCUR
+    End Function
+
+    Public Function A10(ByVal DELTA, ByVal LARC, ByVal RADIO)
+        DELTA = PASAR(DELTA, DELTA)
+        RADIO = LARC / (2 * Math.Sin(DELTA * 0.5))
+        Return RADIO
+    End Function
+
+    Public Function A11(ByVal RADIO, ByVal LARC, ByVal DELTA)
+        Dim DELTA1 As Double
+        Dim TEMP As Double
+        ' The chord must not exceed 2R, or the square root has no real value.
+        TEMP = Math.Sqrt(4 * RADIO * RADIO - LARC * LARC)
+        DELTA1 = 2 * Math.Atan(LARC / TEMP)
+        DELTA1 = radianess(DELTA1, DELTA)
+        Return DELTA1
+    End Function
+
+    Public Function A12(ByVal TANG, ByVal LARC, ByVal DELTA)
+        Dim TEMP As Double
+        ' The chord must not exceed 2T, because cos(Delta/2) = chord/(2T).
+        TEMP = Math.Sqrt(4 * TANG * TANG - LARC * LARC)
+        DELTA = 2 * Math.Atan(TEMP / LARC)
+        DELTA = radianess(DELTA, DELTA)
+        Return DELTA
+    End Function
+
+    Public Function A13(ByVal LCUR, ByVal LARC, ByVal DELTA)
+        Dim Pi As Double
+        Pi = 4 * Math.Atan(1.0#)
+        Dim DeltaAprox As Double, tmpDelta As Double, FPRIMA As Double, TOLER As Double
+        Dim icount As Double
+        TOLER = 0.0001
+        icount = 0
+        ' Newton's method on Delta*chord - 2*L*sin(Delta/2) = 0, starting at pi. Pi holds the
+        ' current estimate, not the constant.
+        Do
+            DeltaAprox = Pi * LARC - 2 * LCUR * Math.Sin(0.5 * Pi)
+            FPRIMA = LARC - LCUR * Math.Cos(0.5 * Pi)
+            tmpDelta = Pi - DeltaAprox / FPRIMA
+            Pi = tmpDelta
+            icount = icount + 1
+            ' After 200 iterations it returns -10000 as a number instead of DMS text.
+            If icount = 200 Then
+                MsgBox("Revise los datos para calcular", MsgBoxStyle.Critical, "Error")
+                DELTA = -10000
+                Return DELTA
+            End If
+        Loop Until System.Math.Abs(DeltaAprox) <= TOLER
+        DELTA = Pi
+        DELTA = radianess(DELTA, DELTA)
+        Return DELTA
+    End Function
+
+    Public Function A14(ByVal EXT, ByVal DELTA, ByVal RADIO)
+        DELTA = PASAR(DELTA, DELTA)
+        Dim TEMP As Double
+        TEMP = 1 / Math.Cos(0.5 * DELTA)
+        ' A zero deflection makes the divisor zero.
+        RADIO = EXT / (TEMP - 1)
+        Return RADIO
+    End Function
+
+    Public Function A15(ByVal RADIO, ByVal EXT, ByVal TANG)
+        ' This follows from (R+E)^2 = R^2 + T^2.
+        TANG = Math.Sqrt(EXT * EXT + 2 * EXT * RADIO)
+        Return TANG
+    End Function
+
+    Public Function A16(ByVal TANG, ByVal EXT, ByVal RADIO)
+        ' E = 0 divides by zero.
+        RADIO = (TANG * TANG - EXT * EXT) / (2 * EXT)
+        Return RADIO
+    End Function
+
+    Public Function A17(ByVal EXT, ByVal LCUR, ByVal DELTA)
+        Dim Pi As Double
+        Pi = 2 * Math.Atan(1.0#)
+        Dim T As Double, TOLER As Double, FUNCTION1 As Double, FPRIMA As Double, DELTAAPROX As Double
+        Dim ICOUNT As Double, CVAR As Double
+
+        T = EXT / LCUR
+        TOLER = 0.0001
+        ICOUNT = 0
+        ' Solves 1 + t*Delta - sec(Delta/2) = 0 with t = E/L, starting at pi/2. Delta = 0 is also
+        ' a root.
+        Do
+
+            CVAR = Math.Cos(0.5 * Pi)
+
+            FUNCTION1 = 1 + T * Pi - 1 / CVAR
+            FPRIMA = T - 0.5 * Math.Sin(0.5 * Pi) / (CVAR * CVAR)
+            DELTAAPROX = Pi - FUNCTION1 / FPRIMA
+            Pi = DeltaAprox
+            ICOUNT = ICOUNT + 1
+            If ICOUNT = 200 Then
+                DELTA = -10000
+                MsgBox("Revise los datos para calcular", MsgBoxStyle.Critical, "Error")
+                Return DELTA
+            End If
+        Loop Until System.Math.Abs(FUNCTION1) <= TOLER
+        DELTA = Pi
+        DELTA = radianess(DELTA, DELTA)
+        Return DELTA
+    End Function
+
+    Public Function A18(ByVal TANXX, ByVal LCURX, ByVal DELFI)
+        Dim PI As Double, DELTAAP As Double, TOLER As Double, ICOUNT As Double
+        Dim FUNCTION1 As Double, FPRIMA As Double, yi As Double, PI1 As Double
+        Dim T As Double
+        PI = 5 * Math.Atan(1.0#)
+        PI1 = 4 * Math.Atan(1.0#)
+        Pi = 0
+        TOLER = 0.0001
+        ICOUNT = 0
+        T = Math.Tan(Pi * 0.5)
+        FUNCTION1 = Pi - yi
+        FPRIMA = 1 - 0.5 * (1 + yi * yi)
+        DELTAAP = Pi - FUNCTION1 / FPRIMA
+        Pi = DELTAAP
+        ICOUNT += 1
+        If ICOUNT = 200 Then
+        End If
+        DELFI = -10000
+        Return DELFI
+    End Function
+
+    Public Function A2(ByVal RADIO, ByVal DELTA, ByVal LARC)
+        DELTA = PASAR(DELTA, DELTA)
+        LARC = 2 * RADIO * Math.Sin(0.5 * DELTA)
+        Return LARC
+    End Function
+
+    Public Function A3(ByVal RADIO, ByVal DELTA, ByVal EXT)
+        DELTA = PASAR(DELTA, DELTA)
+        Dim temp As Double
+        temp = Math.Cos(0.5 * DELTA)
+        EXT = RADIO * (1 / temp - 1)
+        Return EXT
+    End Function
+
+    Public Function A4(ByVal EXT, ByVal LARC, ByVal DELTA)
+        Dim DELTAAPROX As Double, TOLER As Double
+        Dim PI As Double
+        PI = 4 * Math.Atan(1.0#)
+        Dim FUNCTION1 As Double, FPRIMA As Double, ICOUNT As Double, T As Double
+        TOLER = 0.0001
+        ICOUNT = 0
+        T = EXT / LARC
+        ' Newton's method on t*sin(Delta) + cos(Delta/2) - 1 = 0 with t = E/chord, starting at pi.
+        ' Failure returns -10000 without a message.
+        Do
+            FUNCTION1 = T * Math.Sin(PI) + Math.Cos(0.5 * PI) - 1
+            FPRIMA = T * Math.Cos(PI) - 0.5 * Math.Sin(0.5 * PI)
+            DELTAAPROX = PI - FUNCTION1 / FPRIMA
+            PI = DeltaAprox
+            ICOUNT += 1
+            If ICOUNT = 200 Then
+                DELTA = -10000
+                Return DELTA
+            End If
+        Loop Until System.Math.Abs(FUNCTION1) <= TOLER
+        DELTA = Pi
+        DELTA = radianess(DELTA, DELTA)
+        Return DELTA
+    End Function
+
+    Public Function A5(ByVal TANG, ByVal DELTA, ByVal RADIO)
+        DELTA = PASAR(DELTA, DELTA)
+        RADIO = TANG / Math.Tan(DELTA * 0.5)
+        Return RADIO
+    End Function
+
+    Public Function A6(ByVal RADIO, ByVal TANG, ByVal DELTA)
+        DELTA = 2 * Math.Atan(TANG / RADIO)
+        DELTA = radianess(DELTA, DELTA)
+        Return DELTA
+    End Function
+
+    Public Function A7(ByVal DELTA, ByVal LCUR, ByVal RADIO)
+        DELTA = PASAR(DELTA, DELTA)
+        RADIO = LCUR / DELTA
+        Return RADIO
+    End Function
+
+    Public Function A8(ByVal RADIO, ByVal LCUR, ByVal DELTA)
+        DELTA = LCUR / RADIO
+        DELTA = radianess(DELTA, DELTA)
+        Return DELTA
+    End Function
+
+    Public Function A9(ByVal T, ByVal LCUR, ByVal DELTAW)
+        Dim PI As Double, DELTAAPROX As Double, TOLER As Double, FUNCTION1 As Double, FPRIMA As Double
+        Dim ICOUNT As Double, W As Double
+        PI = 2 * Math.Atan(1.0#)
+        TOLER = 0.0001
+        ICOUNT = 0
+        ' Solves Delta*T - L*tan(Delta/2) = 0, starting at pi/2. Delta = 0 is also a root.
+        Do
+            W = Math.Tan(0.5 * PI)
+            FUNCTION1 = PI * T - LCUR * W
+            FPRIMA = T - 0.5 * LCUR * (1 + W * W)
+            DELTAAPROX = PI - FUNCTION1 / FPRIMA
+            PI = DeltaAprox
+            ICOUNT += 1
+            If ICOUNT = 200 Then
+                DELTAW = -10000
+                Return DELTAW
+            End If
+        Loop Until System.Math.Abs(FUNCTION1) <= TOLER
+        DELTAW = Pi
+        DELTAW = radianess(DELTAW, DELTAW)
+        Return DELTAW
+    End Function
+
+    ''' <summary>
+    ''' Parses "D.MMSS" text into radians: the last two characters are seconds, the two before them
+    ''' minutes, and everything before the separator degrees. For example, "30.1530" gives 30*3600 +
+    ''' 15*60 + 30 = 108930 arcseconds, which is 30.2583 degrees or 0.5281 rad. Input needs at least
+    ''' five characters, with minutes and seconds always two digits. The FR value passed in is
+    ''' ignored.
+    ''' </summary>
+    Public Function PASAR(ByVal GRADOS As String, ByVal FR As Double)
+
+        Dim GRABAR As String
+        Dim pk As Double
+        pk = 3600
+        Dim s1 As String, DELTA As String
+        Dim LON As Double, LON1 As Double, LON2 As Double
+        s1 = GRADOS
+        LON = Len(s1)
+        LON1 = LON - 5
+        LON2 = LON - 3
+        GRABAR = Left(s1, LON1)
+        DELTA = Mid((s1), LON2, 2)
+        Dim SEGUNDO As String
+        SEGUNDO = Right(s1, 2)
+        FR = pk * Val(GRABAR) + 60 * Val(DELTA) + Val(SEGUNDO)
+
+        FR = FR / pkp
+        FR = FR * (pi / ck)
+        Return FR
+    End Function
+
+    ''' <summary>
+    ''' Formats radians as "D.MMSS" text with seconds truncated. For example, 0.5 rad is 103132.4
+    ''' arcseconds, which gives "28.3852". The drad value passed in is ignored.
+    ''' </summary>
+    Public Function radianess(ByVal valor1, ByVal drad)
+
+        pi = 4 * Math.Atan(1.0#)
+        Dim ck As Double
+        ' 648000/pi is the number of arcseconds in one radian.
+        ck = 648000 / pi
+        Dim a As Double, b, c, d, e, p1 As Integer
+        a = valor1 * ck
+        Dim RAD, GRAD, SEGUN As String
+        p1 = 60
+
+        c = Int(a / pkp)
+
+        b = a - c * pkp
+
+        d = Int(b / p1)
+
+        e = b - d * p1
+
+        RAD = Str(c)
+
+        GRAD = Str(d)
+
+        e = Int(e)
+
+        SEGUN = Str(e)
+
+        ' Str puts a leading space before non-negative numbers, so Mid starting at 2 strips it
+        ' before padding to two digits.
+        If c < 10 Then
+            RAD = "0" & Mid(RAD, 2, 1)
+        Else
+            RAD = Mid(RAD, 2, Len(RAD) - 1)
+        End If
+
+        If d < 10 Then
+            GRAD = "0" & Mid(GRAD, 2, 1)
+        Else
+            GRAD = Mid(GRAD, 2, 2)
+        End If
+        If e < 10 Then
+            SEGUN = "0" & Mid(SEGUN, 2, 1)
+        Else
+            SEGUN = Mid(SEGUN, 2, 2)
+        End If
+
+        drad = RAD & "." & GRAD & SEGUN
+        Return drad
+    End Function
+
+End Module
