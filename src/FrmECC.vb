@@ -5,13 +5,11 @@
 ''' </summary>
 Public Class FrmECC
     ''' <summary>
-    ''' VAR1 keeps the first value entered and VAR2 the second, both converted to Integer. VAR1 = 0
-    ''' means no value has been taken yet. A first entry that rounds to 0, such as 0.4, is therefore
-    ''' not counted, and the next field is treated as the first again. Conversion rounds half to
-    ''' even (12.5 gives 12, 13.5 gives 14), and a value above 2147483647 throws OverflowException.
+    ''' VAR1 keeps the first value entered and VAR2 the second. VAR1 = 0 means no value has been
+    ''' taken yet.
     ''' </summary>
-    Dim VAR1 As Integer = 0
-    Dim VAR2 As Integer = 0
+    Dim VAR1 As Double = 0
+    Dim VAR2 As Double = 0
     ''' <summary>
     ''' Each of these keeps the last number read from its field and is passed as the third argument
     ''' of the calculation calls.
@@ -165,6 +163,7 @@ Public Class FrmECC
                         TextBox4.Text = Format(A1(Val(TextBox1.Text), Val(TextBox3.Text), locurva), "###0.000")
                         TextBox5.Text = Format(A2(Val(TextBox1.Text), Val(TextBox3.Text), locuerda), "###0.000")
                         TextBox6.Text = Format(A3(Val(TextBox1.Text), Val(TextBox3.Text), external), "###0.000")
+                        BLOQUEAR()
                     End If
                 Else
 
@@ -336,9 +335,7 @@ Public Class FrmECC
                             Else
                                 ' Arc length and chord alone: VAR1 holds the chord entered first
                                 ' and VAR2 the arc. An arc shorter than its chord is rejected and
-                                ' the form is cleared. Both are compared as whole numbers, so a
-                                ' chord of 100.4 and an arc of 100.2 compare 100 with 100 and
-                                ' pass. Equal values also pass.
+                                ' the form is cleared. Equal values pass.
                                 If VAR2 < VAR1 Then
                                     MsgBox("Revise los datos", MsgBoxStyle.Critical, "Error")
                                     limpiar()
@@ -405,7 +402,7 @@ Public Class FrmECC
                             Else
                                 ' Mirror of the arc-and-chord check: VAR1 holds the arc entered
                                 ' first and VAR2 the chord. A chord longer than the arc is
-                                ' rejected, with the same whole-number comparison.
+                                ' rejected.
                                 If (VAR1 < VAR2) Then
                                     MsgBox("Revise los datos", MsgBoxStyle.Critical, "Error")
                                     limpiar()

@@ -253,11 +253,10 @@ Module GLOBALES
     End Function
 
     ''' <summary>
-    ''' Parses "D.MMSS" text into radians: the last two characters are seconds, the two before them
-    ''' minutes, and everything before the separator degrees. For example, "30.1530" gives 30*3600 +
-    ''' 15*60 + 30 = 108930 arcseconds, which is 30.2583 degrees or 0.5281 rad. Input needs at least
-    ''' five characters, with minutes and seconds always two digits. The FR value passed in is
-    ''' ignored.
+    ''' Parses a D.MMSS value into radians. It is first written with four decimals, so 30.153
+    ''' becomes "30.1530": the last two characters are seconds, the two before them minutes, and
+    ''' everything before the separator degrees. "30.1530" gives 30*3600 + 15*60 + 30 = 108930
+    ''' arcseconds, which is 30.2583 degrees or 0.5281 rad. The FR value passed in is ignored.
     ''' </summary>
     Public Function PASAR(ByVal GRADOS As String, ByVal FR As Double)
 
@@ -266,7 +265,7 @@ Module GLOBALES
         pk = 3600
         Dim s1 As String, DELTA As String
         Dim LON As Double, LON1 As Double, LON2 As Double
-        s1 = GRADOS
+        s1 = Format(CDbl(GRADOS), "0.0000")
         LON = Len(s1)
         LON1 = LON - 5
         LON2 = LON - 3

@@ -79,4 +79,26 @@ Public Class FrmECCTests
         Assert.Equal("", Field(3).Text)
         Assert.True(Field(3).Enabled)
     End Sub
+
+    <Fact>
+    Public Sub DeltaIsReadAsDegreesMinutesSecondsWhateverItsTrailingZeros()
+        Leave(1, "100")
+        Leave(3, "30.1530")
+        Assert.Equal({"100", "27.037", "30.1530", "52.811", "52.199", "3.590"}, Fields())
+    End Sub
+
+    <Fact>
+    Public Sub DeltaThenRadioLocksTheFields()
+        Leave(3, "45.1234")
+        Leave(1, "100")
+        Assert.Equal("41.636", Field(2).Text)
+        Assert.All(Enumerable.Range(1, 6), Sub(n) Assert.False(Field(n).Enabled))
+    End Sub
+
+    <Fact>
+    Public Sub AFirstValueUnderOneHalfCounts()
+        Leave(6, "0.4")
+        Leave(1, "500")
+        Assert.Equal({"500", "20.004", "04.3456", "39.987", "39.977", "0.4"}, Fields())
+    End Sub
 End Class
