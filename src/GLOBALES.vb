@@ -290,7 +290,7 @@ Module GLOBALES
         Dim ck As Double
         ' 648000/pi is the number of arcseconds in one radian.
         ck = 648000 / pi
-        Dim a As Double, b, c, d, e, p1 As Integer
+        Dim a, b, e As Double, c, d, p1 As Integer
         a = valor1 * ck
         Dim RAD, GRAD, SEGUN As String
         p1 = 60

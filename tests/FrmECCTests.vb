@@ -88,6 +88,13 @@ Public Class FrmECCTests
     End Sub
 
     <Fact>
+    Public Sub DeltaFoundKeepsWholeSecondsAndNeverSixtyMinutes()
+        Leave(1, "100")
+        Leave(4, "80.285")
+        Assert.Equal("45.5959", Field(3).Text)
+    End Sub
+
+    <Fact>
     Public Sub DeltaThenRadioLocksTheFields()
         Leave(3, "45.1234")
         Leave(1, "100")
@@ -99,6 +106,6 @@ Public Class FrmECCTests
     Public Sub AFirstValueUnderOneHalfCounts()
         Leave(6, "0.4")
         Leave(1, "500")
-        Assert.Equal({"500", "20.004", "04.3456", "39.987", "39.977", "0.4"}, Fields())
+        Assert.Equal({"500", "20.004", "04.3455", "39.985", "39.974", "0.4"}, Fields())
     End Sub
 End Class
