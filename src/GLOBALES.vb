@@ -1,10 +1,7 @@
 Module GLOBALES
 
-    ''' <summary>
-    ''' pkp is the number of arcseconds in a degree, and ck is the degrees in pi radians.
-    ''' </summary>
-    Dim pkp As Integer = 3600
-    Dim ck As Integer = 180
+    Dim segundos_por_grado As Integer = 3600
+    Dim grados_en_pi As Integer = 180
     Dim pi As Double = 4 * Math.Atan(1.0#)
 
     ''' <summary>
@@ -260,23 +257,21 @@ Module GLOBALES
     ''' </summary>
     Public Function PASAR(ByVal GRADOS As String, ByVal FR As Double)
 
-        Dim GRABAR As String
-        Dim pk As Double
-        pk = 3600
-        Dim s1 As String, DELTA As String
+        Dim GRADO As String
+        Dim s1 As String, MINUTO As String
         Dim LON As Double, LON1 As Double, LON2 As Double
         s1 = Format(CDbl(GRADOS), "0.0000")
         LON = Len(s1)
         LON1 = LON - 5
         LON2 = LON - 3
-        GRABAR = Left(s1, LON1)
-        DELTA = Mid((s1), LON2, 2)
+        GRADO = Left(s1, LON1)
+        MINUTO = Mid(s1, LON2, 2)
         Dim SEGUNDO As String
         SEGUNDO = Right(s1, 2)
-        FR = pk * Val(GRABAR) + 60 * Val(DELTA) + Val(SEGUNDO)
+        FR = segundos_por_grado * Val(GRADO) + 60 * Val(MINUTO) + Val(SEGUNDO)
 
-        FR = FR / pkp
-        FR = FR * (pi / ck)
+        FR = FR / segundos_por_grado
+        FR = FR * (pi / grados_en_pi)
         Return FR
     End Function
 
@@ -286,51 +281,50 @@ Module GLOBALES
     ''' </summary>
     Public Function radianess(ByVal valor1, ByVal drad)
 
-        pi = 4 * Math.Atan(1.0#)
-        Dim ck As Double
+        Dim segundos_por_radian As Double
         ' 648000/pi is the number of arcseconds in one radian.
-        ck = 648000 / pi
-        Dim a, b, e As Double, c, d, p1 As Integer
-        a = valor1 * ck
-        Dim RAD, GRAD, SEGUN As String
-        p1 = 60
+        segundos_por_radian = 648000 / pi
+        Dim a, b, e As Double, c, d, segundos_por_minuto As Integer
+        a = valor1 * segundos_por_radian
+        Dim GRADO, MINUTO, SEGUNDO As String
+        segundos_por_minuto = 60
 
-        c = Int(a / pkp)
+        c = Int(a / segundos_por_grado)
 
-        b = a - c * pkp
+        b = a - c * segundos_por_grado
 
-        d = Int(b / p1)
+        d = Int(b / segundos_por_minuto)
 
-        e = b - d * p1
+        e = b - d * segundos_por_minuto
 
-        RAD = Str(c)
+        GRADO = Str(c)
 
-        GRAD = Str(d)
+        MINUTO = Str(d)
 
         e = Int(e)
 
-        SEGUN = Str(e)
+        SEGUNDO = Str(e)
 
         ' Str puts a leading space before non-negative numbers, so Mid starting at 2 strips it
         ' before padding to two digits.
         If c < 10 Then
-            RAD = "0" & Mid(RAD, 2, 1)
+            GRADO = "0" & Mid(GRADO, 2, 1)
         Else
-            RAD = Mid(RAD, 2, Len(RAD) - 1)
+            GRADO = Mid(GRADO, 2, Len(GRADO) - 1)
         End If
 
         If d < 10 Then
-            GRAD = "0" & Mid(GRAD, 2, 1)
+            MINUTO = "0" & Mid(MINUTO, 2, 1)
         Else
-            GRAD = Mid(GRAD, 2, 2)
+            MINUTO = Mid(MINUTO, 2, 2)
         End If
         If e < 10 Then
-            SEGUN = "0" & Mid(SEGUN, 2, 1)
+            SEGUNDO = "0" & Mid(SEGUNDO, 2, 1)
         Else
-            SEGUN = Mid(SEGUN, 2, 2)
+            SEGUNDO = Mid(SEGUNDO, 2, 2)
         End If
 
-        drad = RAD & "." & GRAD & SEGUN
+        drad = GRADO & "." & MINUTO & SEGUNDO
         Return drad
     End Function
 
