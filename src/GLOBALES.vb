@@ -62,19 +62,18 @@ Module GLOBALES
     End Function
 
     Public Function A13(ByVal LCUR, ByVal LARC, ByVal DELTA)
-        Dim Pi As Double
-        Pi = 4 * Math.Atan(1.0#)
-        Dim DeltaAprox As Double, tmpDelta As Double, FPRIMA As Double, TOLER As Double
+        Dim DELTAACTUAL As Double
+        DELTAACTUAL = pi
+        Dim FUNCTION1 As Double, DELTAAPROX As Double, FPRIMA As Double, TOLER As Double
         Dim icount As Double
         TOLER = 0.0001
         icount = 0
-        ' Newton's method on Delta*chord - 2*L*sin(Delta/2) = 0, starting at pi. Pi holds the
-        ' current estimate, not the constant.
+        ' Newton's method on Delta*chord - 2*L*sin(Delta/2) = 0, starting at pi.
         Do
-            DeltaAprox = Pi * LARC - 2 * LCUR * Math.Sin(0.5 * Pi)
-            FPRIMA = LARC - LCUR * Math.Cos(0.5 * Pi)
-            tmpDelta = Pi - DeltaAprox / FPRIMA
-            Pi = tmpDelta
+            FUNCTION1 = DELTAACTUAL * LARC - 2 * LCUR * Math.Sin(0.5 * DELTAACTUAL)
+            FPRIMA = LARC - LCUR * Math.Cos(0.5 * DELTAACTUAL)
+            DELTAAPROX = DELTAACTUAL - FUNCTION1 / FPRIMA
+            DELTAACTUAL = DELTAAPROX
             icount = icount + 1
             ' After 200 iterations it returns -10000 as a number instead of DMS text.
             If icount = 200 Then
@@ -82,8 +81,8 @@ Module GLOBALES
                 DELTA = -10000
                 Return DELTA
             End If
-        Loop Until System.Math.Abs(DeltaAprox) <= TOLER
-        DELTA = Pi
+        Loop Until System.Math.Abs(FUNCTION1) <= TOLER
+        DELTA = DELTAACTUAL
         DELTA = radianess(DELTA, DELTA)
         Return DELTA
     End Function
@@ -110,8 +109,8 @@ Module GLOBALES
     End Function
 
     Public Function A17(ByVal EXT, ByVal LCUR, ByVal DELTA)
-        Dim Pi As Double
-        Pi = 2 * Math.Atan(1.0#)
+        Dim DELTAACTUAL As Double
+        DELTAACTUAL = 2 * Math.Atan(1.0#)
         Dim T As Double, TOLER As Double, FUNCTION1 As Double, FPRIMA As Double, DELTAAPROX As Double
         Dim ICOUNT As Double, CVAR As Double
 
@@ -122,12 +121,12 @@ Module GLOBALES
         ' a root.
         Do
 
-            CVAR = Math.Cos(0.5 * Pi)
+            CVAR = Math.Cos(0.5 * DELTAACTUAL)
 
-            FUNCTION1 = 1 + T * Pi - 1 / CVAR
-            FPRIMA = T - 0.5 * Math.Sin(0.5 * Pi) / (CVAR * CVAR)
-            DELTAAPROX = Pi - FUNCTION1 / FPRIMA
-            Pi = DeltaAprox
+            FUNCTION1 = 1 + T * DELTAACTUAL - 1 / CVAR
+            FPRIMA = T - 0.5 * Math.Sin(0.5 * DELTAACTUAL) / (CVAR * CVAR)
+            DELTAAPROX = DELTAACTUAL - FUNCTION1 / FPRIMA
+            DELTAACTUAL = DELTAAPROX
             ICOUNT = ICOUNT + 1
             If ICOUNT = 200 Then
                 DELTA = -10000
@@ -135,12 +134,12 @@ Module GLOBALES
                 Return DELTA
             End If
         Loop Until System.Math.Abs(FUNCTION1) <= TOLER
-        DELTA = Pi
+        DELTA = DELTAACTUAL
         DELTA = radianess(DELTA, DELTA)
         Return DELTA
     End Function
 
-    Public Function A18(ByVal TANXX, ByVal LCURX, ByVal DELFI)
+    Public Function A18(ByVal TANG, ByVal LCUR, ByVal DELTA)
         Dim PI As Double, DELTAAP As Double, TOLER As Double, ICOUNT As Double
         Dim FUNCTION1 As Double, FPRIMA As Double, yi As Double, PI1 As Double
         Dim T As Double
@@ -157,8 +156,8 @@ Module GLOBALES
         ICOUNT += 1
         If ICOUNT = 200 Then
         End If
-        DELFI = -10000
-        Return DELFI
+        DELTA = -10000
+        Return DELTA
     End Function
 
     Public Function A2(ByVal RADIO, ByVal DELTA, ByVal LARC)
@@ -177,8 +176,8 @@ Module GLOBALES
 
     Public Function A4(ByVal EXT, ByVal LARC, ByVal DELTA)
         Dim DELTAAPROX As Double, TOLER As Double
-        Dim PI As Double
-        PI = 4 * Math.Atan(1.0#)
+        Dim DELTAACTUAL As Double
+        DELTAACTUAL = pi
         Dim FUNCTION1 As Double, FPRIMA As Double, ICOUNT As Double, T As Double
         TOLER = 0.0001
         ICOUNT = 0
@@ -186,17 +185,17 @@ Module GLOBALES
         ' Newton's method on t*sin(Delta) + cos(Delta/2) - 1 = 0 with t = E/chord, starting at pi.
         ' Failure returns -10000 without a message.
         Do
-            FUNCTION1 = T * Math.Sin(PI) + Math.Cos(0.5 * PI) - 1
-            FPRIMA = T * Math.Cos(PI) - 0.5 * Math.Sin(0.5 * PI)
-            DELTAAPROX = PI - FUNCTION1 / FPRIMA
-            PI = DeltaAprox
+            FUNCTION1 = T * Math.Sin(DELTAACTUAL) + Math.Cos(0.5 * DELTAACTUAL) - 1
+            FPRIMA = T * Math.Cos(DELTAACTUAL) - 0.5 * Math.Sin(0.5 * DELTAACTUAL)
+            DELTAAPROX = DELTAACTUAL - FUNCTION1 / FPRIMA
+            DELTAACTUAL = DELTAAPROX
             ICOUNT += 1
             If ICOUNT = 200 Then
                 DELTA = -10000
                 Return DELTA
             End If
         Loop Until System.Math.Abs(FUNCTION1) <= TOLER
-        DELTA = Pi
+        DELTA = DELTAACTUAL
         DELTA = radianess(DELTA, DELTA)
         Return DELTA
     End Function
@@ -225,28 +224,28 @@ Module GLOBALES
         Return DELTA
     End Function
 
-    Public Function A9(ByVal T, ByVal LCUR, ByVal DELTAW)
-        Dim PI As Double, DELTAAPROX As Double, TOLER As Double, FUNCTION1 As Double, FPRIMA As Double
+    Public Function A9(ByVal TANG, ByVal LCUR, ByVal DELTA)
+        Dim DELTAACTUAL As Double, DELTAAPROX As Double, TOLER As Double, FUNCTION1 As Double, FPRIMA As Double
         Dim ICOUNT As Double, W As Double
-        PI = 2 * Math.Atan(1.0#)
+        DELTAACTUAL = 2 * Math.Atan(1.0#)
         TOLER = 0.0001
         ICOUNT = 0
         ' Solves Delta*T - L*tan(Delta/2) = 0, starting at pi/2. Delta = 0 is also a root.
         Do
-            W = Math.Tan(0.5 * PI)
-            FUNCTION1 = PI * T - LCUR * W
-            FPRIMA = T - 0.5 * LCUR * (1 + W * W)
-            DELTAAPROX = PI - FUNCTION1 / FPRIMA
-            PI = DeltaAprox
+            W = Math.Tan(0.5 * DELTAACTUAL)
+            FUNCTION1 = DELTAACTUAL * TANG - LCUR * W
+            FPRIMA = TANG - 0.5 * LCUR * (1 + W * W)
+            DELTAAPROX = DELTAACTUAL - FUNCTION1 / FPRIMA
+            DELTAACTUAL = DELTAAPROX
             ICOUNT += 1
             If ICOUNT = 200 Then
-                DELTAW = -10000
-                Return DELTAW
+                DELTA = -10000
+                Return DELTA
             End If
         Loop Until System.Math.Abs(FUNCTION1) <= TOLER
-        DELTAW = Pi
-        DELTAW = radianess(DELTAW, DELTAW)
-        Return DELTAW
+        DELTA = DELTAACTUAL
+        DELTA = radianess(DELTA, DELTA)
+        Return DELTA
     End Function
 
     ''' <summary>
