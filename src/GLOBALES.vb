@@ -2,6 +2,7 @@ Module GLOBALES
 
     Dim segundos_por_grado As Integer = 3600
     Dim grados_en_pi As Integer = 180
+    Dim segundos_por_minuto As Integer = 60
     Dim pi As Double = 4 * Math.Atan(1.0#)
 
     ''' <summary>
@@ -267,7 +268,7 @@ Module GLOBALES
         MINUTO = Mid(s1, LON2, 2)
         Dim SEGUNDO As String
         SEGUNDO = Right(s1, 2)
-        FR = segundos_por_grado * Val(GRADO) + 60 * Val(MINUTO) + Val(SEGUNDO)
+        FR = segundos_por_grado * Val(GRADO) + segundos_por_minuto * Val(MINUTO) + Val(SEGUNDO)
 
         FR = FR / segundos_por_grado
         FR = FR * (pi / grados_en_pi)
@@ -283,10 +284,9 @@ Module GLOBALES
         Dim segundos_por_radian As Double
         ' 648000/pi is the number of arcseconds in one radian.
         segundos_por_radian = 648000 / pi
-        Dim a, b, e As Double, c, d, segundos_por_minuto As Integer
+        Dim a, b, e As Double, c, d As Integer
         a = valor1 * segundos_por_radian
         Dim GRADO, MINUTO, SEGUNDO As String
-        segundos_por_minuto = 60
 
         c = Int(a / segundos_por_grado)
 
